@@ -17,7 +17,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.OptimizationWizard.frmMain
+            Me.MainForm = Global.OptimizationWizard.frmTaskScheduler
         End Sub
     End Class
 End Namespace
