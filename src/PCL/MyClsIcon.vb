@@ -6,7 +6,6 @@ Public Class MyClsIcon
     ''' <summary>The width and height of the icon, in pixels.</summary>
     Public Enum IconSize
         Small = 16
-        Large = 32
     End Enum
 
     ''' <summary>
