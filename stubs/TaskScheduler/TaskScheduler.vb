@@ -25,9 +25,10 @@ Public Class ScheduledTasks
     End Function
 
     Public Function OpenTask(ByVal name As String) As Task
-        Using stream As FileStream = File.OpenRead(JobFile(name))
+        Dim jobPath As String = JobFile(name)
+        Using stream As FileStream = File.OpenRead(jobPath)
             Dim t As Task = CType(New BinaryFormatter().Deserialize(stream), Task)
-            t.file = JobFile(name)
+            t.file = jobPath
             Return t
         End Using
     End Function
