@@ -35,8 +35,9 @@ Public Class ScheduledTasks
 
     ''' <summary>A new task, saved only by Task.Save; the name must not be in use.</summary>
     Public Function CreateTask(ByVal name As String) As Task
-        If File.Exists(JobFile(name)) Then Throw New ArgumentException("The task " & name & " already exists.")
-        Return New Task With {.file = JobFile(name)}
+        Dim jobPath As String = JobFile(name)
+        If File.Exists(jobPath) Then Throw New ArgumentException("The task " & name & " already exists.")
+        Return New Task With {.file = jobPath}
     End Function
 
     Public Sub DeleteTask(ByVal name As String)
