@@ -154,6 +154,9 @@ Module Tests
         Create(form, "Twice")
         Check(Schedule("Twice") = "At 09:30 every Monday, Friday of every 1 weeks", "Yes replaces it")
         Check(messages.Where(Function(m) m.StartsWith("A task with the name you specified already exists")).Count() = 2, "asked twice")
+        answers.Enqueue(DialogResult.Yes)
+        Create(form, "Disk: C")
+        Check(messages.Last() = "The task name Disk: C is not valid." AndAlso form.Cursor = Cursors.Default, "a name that can't be used")
     End Sub
 
     Public Sub TestViewTasks()

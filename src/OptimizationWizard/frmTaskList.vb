@@ -31,7 +31,7 @@ Public Class frmTaskList
         For Each T As String In objTS.GetTaskNames
             ' The list shows names without ".job", and the handlers below add ".job" back to
             ' reopen the task, so the item text must stay in that form.
-            aryTaskInfo(0) = T.Replace(".job", "")
+            aryTaskInfo(0) = System.IO.Path.GetFileNameWithoutExtension(T)
             objTask = objTS.OpenTask(T)
             aryTaskInfo(1) = objTask.NextRunTime
             aryTaskInfo(2) = objTask.ApplicationName

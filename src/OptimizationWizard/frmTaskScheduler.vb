@@ -54,10 +54,19 @@ Public Class frmTaskScheduler
             ' Any exception from CreateTask is taken to mean that the name is already in use, and
             ' the user is offered a replacement.
             If MessageBox.Show("A task with the name you specified already exists, would you like to replace it?", "Question", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                scheduledTasks.DeleteTask(txtTaskName.Text)
-                Application.DoEvents()
-                schedTask = scheduledTasks.CreateTask(txtTaskName.Text)
+                Try
+                    scheduledTasks.DeleteTask(txtTaskName.Text)
+                    Application.DoEvents()
+                    schedTask = scheduledTasks.CreateTask(txtTaskName.Text)
+                Catch exRetry As Exception
+                    ' The name was not in use after all, or can't be used: tell the user why.
+                    MessageBox.Show(exRetry.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.error)
+                    scheduledTasks.Dispose()
+                    Me.Cursor = Cursors.Default
+                    Exit Sub
+                End Try
             Else
+                scheduledTasks.Dispose()
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End If
@@ -96,7 +105,9 @@ Public Class frmTaskScheduler
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.error)
             ' The task was already created above, so any failure while configuring or saving it
             ' deletes it again. This leaves no half-set-up task under that name.
+            schedTask.Close()
             scheduledTasks.DeleteTask(txtTaskName.Text)
+            scheduledTasks.Dispose()
         End Try
         Me.Cursor = Cursors.Default
     End Sub

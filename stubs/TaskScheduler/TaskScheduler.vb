@@ -33,8 +33,9 @@ Public Class ScheduledTasks
         End Using
     End Function
 
-    ''' <summary>A new task, saved only by Task.Save; the name must not be in use.</summary>
+    ''' <summary>A new task, saved only by Task.Save; the name must be a Windows file name not in use.</summary>
     Public Function CreateTask(ByVal name As String) As Task
+        If name.IndexOfAny("\/:*?""<>|".ToCharArray()) >= 0 Then Throw New ArgumentException("The task name " & name & " is not valid.")
         Dim jobPath As String = JobFile(name)
         If File.Exists(jobPath) Then Throw New ArgumentException("The task " & name & " already exists.")
         Return New Task With {.file = jobPath}
